@@ -417,6 +417,8 @@ NextKey:
     Private ReadOnly Property GetStartMenuFiles As String()
         Get
             Dim FromPath As String = Environment.GetFolderPath(Environment.SpecialFolder.StartMenu).ToString
+            ' Starts empty, so a machine with no shortcut gives an empty list rather than Nothing.
+            arrEachDirFiles = New String() {}
             GetEachDirFiles(FromPath, True, "*.lnk")
             FromPath = Environment.ExpandEnvironmentVariables("%ProgramData%") & "\Microsoft\Windows\Start Menu"
             GetEachDirFiles(FromPath, False, "*.lnk")
