@@ -8,6 +8,6 @@ cd bin
 status=0
 MONO_IOMAP=all PATH="$PWD:$PATH" xvfb-run -a -s "-screen 0 1280x1024x24" \
   mono "${NUGET_PACKAGES:-$HOME/.nuget/packages}/nunit.consolerunner/3.16.3/tools/nunit3-console.exe" \
-  ${TESTS:-SmartUninstaller.Tests.dll} --agents=1 || status=$?
+  ${TESTS:-SmartUninstaller.Tests.dll Shutdown.Tests.dll} --agents=1 || status=$?
 sed -n 's/^<test-run .* passed="\([0-9]*\)" failed="\([0-9]*\)".*/\1 passed, \2 failed/p' TestResult.xml
 exit $status
