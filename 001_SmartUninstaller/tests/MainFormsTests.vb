@@ -26,6 +26,15 @@ Imports Microsoft.Win32
         Assert.IsNotNull(Registry.LocalMachine.OpenSubKey(KeyNormal))
     End Sub
 
+    <Test()> Public Sub TheIconIsTakenFromTheFileAndIndexThatDisplayIconNames()
+        Dim strAssembly As String = GetType(MainFormsTests).Assembly.Location
+        AddEntry(KeyNormal, "SUTestIcon", "DisplayName", "SUTest Icon", "UninstallString", "true", "DisplayIcon", strAssembly & ",0")
+        AddEntry(KeyNormal, "SUTestNoIcon", "DisplayName", "SUTest No Icon", "UninstallString", "true", "DisplayIcon", strAssembly & ",1")
+        Dim frmMain As MainForms = OpenMainForm()
+        Assert.Greater(Row(frmMain.livPrograms, "SUTest Icon").ImageIndex, 0)
+        Assert.AreEqual(0, Row(frmMain.livPrograms, "SUTest No Icon").ImageIndex)
+    End Sub
+
     <Test()> Public Sub HideHotfixesLeavesOutKBNames()
         AddEntry(KeyNormal, "SUTestKB100", "DisplayName", "SUTest Update (KB100)", "UninstallString", "true")
         Dim frmMain As MainForms = OpenMainForm()
