@@ -184,12 +184,13 @@ Namespace ScbSoftware.Windows.Forms
 
     ''' <summary>
     ''' A wizard page: a panel whose header band (when Header is True) shows the title, subtitle and
-    ''' image above its controls.
+    ''' image over the top of its controls, which leave that room free.
     ''' </summary>
     Public Class WizardPage
         Inherits Panel
 
         Private Const HeaderHeight As Integer = 64
+        Private ReadOnly pnlHeader As New Panel With {.Visible = False}
         Private blnHeader As Boolean
 
         Public Property HeaderTitle() As String = ""
@@ -204,27 +205,42 @@ Namespace ScbSoftware.Windows.Forms
         ''' </summary>
         Public Property PreviousPage() As Integer
 
+        Public Sub New()
+            AddHandler pnlHeader.Paint, AddressOf PaintHeader
+            Controls.Add(pnlHeader)
+        End Sub
+
         Public Property Header() As Boolean
             Get
                 Return blnHeader
             End Get
             Set(ByVal value As Boolean)
                 blnHeader = value
-                Padding = New Padding(0, If(value, HeaderHeight, 0), 0, 0)
-                Invalidate()
+                pnlHeader.Visible = value
             End Set
         End Property
 
-        Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
-            MyBase.OnPaint(e)
-            If Not blnHeader Then Return
+        ''' <summary>
+        ''' Keeps the header band above the controls added to the page.
+        ''' </summary>
+        Protected Overrides Sub OnControlAdded(ByVal e As ControlEventArgs)
+            MyBase.OnControlAdded(e)
+            pnlHeader.BringToFront()
+        End Sub
+
+        Protected Overrides Sub OnLayout(ByVal e As LayoutEventArgs)
+            pnlHeader.SetBounds(0, 0, ClientSize.Width, HeaderHeight)
+            MyBase.OnLayout(e)
+        End Sub
+
+        Private Sub PaintHeader(ByVal sender As Object, ByVal e As PaintEventArgs)
             Using objBack As New SolidBrush(HeaderBackgroundColor), objFore As New SolidBrush(ForeColor)
-                e.Graphics.FillRectangle(objBack, 0, 0, Width, HeaderHeight)
+                e.Graphics.FillRectangle(objBack, 0, 0, pnlHeader.Width, HeaderHeight)
                 e.Graphics.DrawString(HeaderTitle, HeaderFont, objFore, 12, 12)
                 e.Graphics.DrawString(SubTitle, SubTitleFont, objFore, 24, 36)
             End Using
             If HeaderImageVisible AndAlso HeaderImage IsNot Nothing Then
-                e.Graphics.DrawImage(HeaderImage, Width - HeaderImage.Width - 8, (HeaderHeight - HeaderImage.Height) \ 2)
+                e.Graphics.DrawImage(HeaderImage, pnlHeader.Width - HeaderImage.Width - 8, (HeaderHeight - HeaderImage.Height) \ 2)
             End If
         End Sub
     End Class
