@@ -5,8 +5,9 @@ Imports System.Text
 Imports Microsoft.Win32
 
 ''' <summary>
-''' Set-up shared by the SmartUninstaller tests: uninstall entries under the tests' own key names, a
-''' Start Menu under a temporary %ProgramData%, and the per-user settings put back afterwards.
+''' Set-up shared by the SmartUninstaller tests: the Uninstall keys, uninstall entries under the
+''' tests' own key names, a Start Menu under a temporary %ProgramData%, and the per-user settings put
+''' back afterwards.
 ''' </summary>
 Public MustInherit Class UninstallEntries
 
@@ -17,6 +18,9 @@ Public MustInherit Class UninstallEntries
     Private blnHotFix, blnMarked As Boolean
 
     <SetUp()> Public Sub CreateEntriesFolder()
+        ' Both Uninstall keys, as every 64-bit Windows has them.
+        Registry.LocalMachine.CreateSubKey(KeyNormal).Dispose()
+        Registry.LocalMachine.CreateSubKey(KeyWow32).Dispose()
         strTemp = Path.Combine(Path.GetTempPath, "SUTest" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(StartMenu)
         Environment.SetEnvironmentVariable("ProgramData", strTemp)
