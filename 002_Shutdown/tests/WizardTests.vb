@@ -80,6 +80,7 @@ Imports TaskScheduler
     <Test()> Public Sub StartShowsTheFirstPageAndTheTrialInTheTitle()
         Assert.AreEqual("Auto Shutdown and Reminder 1.0 (Unregistered - 30 days left)", frmWizard.Text)
         Assert.AreEqual(0, CurrentPage)
+        Assert.AreEqual("Next >", frmWizard.AdvancedWizard1.Controls.OfType(Of Button)()(1).Text)
     End Sub
 
     <Test()> Public Sub AShutdownTaskRunsShutDownCommandWithTheActionAndWarningEarlier()
@@ -210,6 +211,7 @@ Imports TaskScheduler
         Assert.AreEqual("Go to first", frmWizard.AdvancedWizard1.Controls.OfType(Of Button)()(1).Text)
         Press(1)
         Assert.AreEqual(0, CurrentPage)
+        Assert.AreEqual("Next >", frmWizard.AdvancedWizard1.Controls.OfType(Of Button)()(1).Text)
         Press(1)
         Press(0)
         Assert.AreEqual(0, CurrentPage)

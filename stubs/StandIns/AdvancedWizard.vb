@@ -59,7 +59,6 @@ Namespace ScbSoftware.Windows.Forms
         Private WithEvents btnNext As New Button With {.Text = "Next >"}
         Private WithEvents btnCancel As New Button With {.Text = "Cancel"}
         Private intCurrent As Integer = -1
-        Private strNextText As String = "Next >"
         Private strFinishText As String = "Finish"
 
         Public Sub New()
@@ -98,13 +97,15 @@ Namespace ScbSoftware.Windows.Forms
             End Set
         End Property
 
+        ''' <summary>
+        ''' The Next button's text until the page changes, which sets it anew.
+        ''' </summary>
         Public Property NextButtonText() As String
             Get
-                Return strNextText
+                Return btnNext.Text
             End Get
             Set(ByVal value As String)
-                strNextText = value
-                ShowNextText()
+                btnNext.Text = value
             End Set
         End Property
 
@@ -156,8 +157,11 @@ Namespace ScbSoftware.Windows.Forms
             RaiseEvent PageChanged(Me, New PageChangedEventArgs(PageIndex))
         End Sub
 
+        ''' <summary>
+        ''' "Next >" on each page but the last, FinishButtonText on the last.
+        ''' </summary>
         Private Sub ShowNextText()
-            btnNext.Text = If(intCurrent >= 0 AndAlso intCurrent = WizardPages.Count - 1, strFinishText, strNextText)
+            btnNext.Text = If(intCurrent >= 0 AndAlso intCurrent = WizardPages.Count - 1, strFinishText, "Next >")
         End Sub
 
         Private Sub btnNext_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnNext.Click
