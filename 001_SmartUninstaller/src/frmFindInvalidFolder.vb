@@ -70,7 +70,9 @@ Public Class frmFindInvalidFolder
                 VPCL.FileOperate.ShellDelToRecycled(item.Text, False)
             Catch
             End Try
-            item.Remove()
+            ' The checked row alone is selected, so that DeleteMoveToNext drops it and selects the next.
+            livInvalidProgramFilesDir.SelectedItems.Clear()
+            item.Selected = True
             '移动到下一行
             VPCL.ListViewMoveToNext.DeleteMoveToNext(livInvalidProgramFilesDir)
             i += 1

@@ -49,16 +49,18 @@ Imports VMPCL
         Assert.AreEqual({True, True, True}, ButtonStates(frmFind))
     End Sub
 
-    <Test()> Public Sub DeleteSendsTheCheckedFoldersAwayAndDropsTheirRows()
-        Dim frmFind As frmFindInvalidFolder = OpenWithFolders("a", "b", "c")
+    <Test()> Public Sub DeleteSendsTheCheckedFoldersAwayAndDropsTheirRowsOnly()
+        Dim frmFind As frmFindInvalidFolder = OpenWithFolders("a", "b", "c", "d")
         frmFind.livInvalidProgramFilesDir.Items(0).Checked = True
         frmFind.livInvalidProgramFilesDir.Items(2).Checked = True
+        frmFind.livInvalidProgramFilesDir.Items(1).Selected = True
         Using objAnswerer As New DialogAnswerer("Yes")
             frmFind.btnDelete.PerformClick()
             Assert.AreEqual({"Confirm Deletion"}, objAnswerer.Titles)
         End Using
-        Assert.AreEqual({False, True, False}, {"a", "b", "c"}.Select(Function(n) Directory.Exists(strTemp & "/" & n)).ToArray)
-        Assert.AreEqual({strTemp & "/b"}, frmFind.livInvalidProgramFilesDir.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray)
+        Assert.AreEqual({False, True, False, True}, {"a", "b", "c", "d"}.Select(Function(n) Directory.Exists(strTemp & "/" & n)).ToArray)
+        Assert.AreEqual({strTemp & "/b", strTemp & "/d"}, frmFind.livInvalidProgramFilesDir.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray)
+        Assert.IsTrue(frmFind.livInvalidProgramFilesDir.Items(1).Selected)
         Assert.IsFalse(Application.OpenForms.OfType(Of ProgressDialog).Any)
     End Sub
 
