@@ -22,6 +22,7 @@ Public Class Uninstaller
 
         ' The saved names are loaded before scanning so rows can be coloured as they are added.
         ' While arrAppName is Nothing, no row is coloured.
+        arrAppName = Nothing
         If MarkedRED = True Then
             If File.Exists(LogFile) Then
                 arrAppName = DatFileApps
@@ -29,9 +30,11 @@ Public Class Uninstaller
         End If
         RK = Registry.LocalMachine.OpenSubKey(Key_Normal)
         GetItem(CpuType, RK, Key_Normal, listViewName, imageListName, imageListName32)
+        RK.Close()
         If CpuType = "x64" Then
             RK = Registry.LocalMachine.OpenSubKey(Key_Wow32)
             GetItem("x86", RK, Key_Wow32, listViewName, imageListName, imageListName32)
+            RK.Close()
         End If
     End Sub
     Private Sub GetItem(ByVal AppType As String, ByVal RegistryKey As RegistryKey, ByVal KeyLocation As String, ByVal listViewName As ListView, ByVal imageListName As ImageList, ByVal imageListName32 As ImageList)
@@ -81,8 +84,8 @@ Public Class Uninstaller
                         End If
                         arrItem(2) = parDate(CStr(objEachRK.GetValue("InstallDate", "")))
                         ' With no recorded install date, the install folder's creation date is
-                        ' used.
-                        If arrItem(2) = "" AndAlso arrItem(5) <> "" Then
+                        ' used where that folder exists.
+                        If arrItem(2) = "" AndAlso arrItem(5) <> "" AndAlso Directory.Exists(arrItem(5)) Then
                             Dim objDir As New System.IO.DirectoryInfo(arrItem(5))
                             arrItem(2) = CStr(objDir.CreationTime.Date)
                         End If
@@ -153,13 +156,15 @@ Public Class Uninstaller
             Catch ex As Exception
             End Try
 NextKey:
+            ' Each entry's key is closed once it has been read, skipped or failed.
+            If objEachRK IsNot Nothing Then objEachRK.Close()
             ' Keeps the window responsive during a long scan.
             Application.DoEvents()
         Next
     End Sub
     ''' <summary>
-    ''' Recolours the rows already listed without rescanning. With marking off, every row returns to
-    ''' black on white.
+    ''' Recolours the rows already listed without rescanning: a row in the saved list returns to black on
+    ''' white. With marking off, every row returns to black on white.
     ''' </summary>
     Public Sub IsNewApp(ByVal ListViewName As ListView)
         Dim arrOldRecord() As String, objLVI As ListViewItem, objLVL As ListViewItem
@@ -171,6 +176,9 @@ NextKey:
                         If Array.IndexOf(Of String)(arrOldRecord, objLVI.Text) < 0 Then
                             objLVI.BackColor = Color.Red
                             objLVI.ForeColor = Color.White
+                        Else
+                            objLVI.BackColor = Color.White
+                            objLVI.ForeColor = Color.Black
                         End If
                     Next
                 End If
@@ -189,6 +197,7 @@ NextKey:
         ' next line throws to the caller.
         objRK = Registry.LocalMachine.OpenSubKey(SubKey & "\" & AppName)
         Size = CStr(objRK.GetValue("EstimatedSize", ""))
+        objRK.Close()
         If DirLocation <> "" AndAlso Size = "" Then
             Try
                 Size = Format(CDbl(GetDirSize(New System.IO.DirectoryInfo(DirLocation)) / 1024), "###,###,##0.00")
@@ -261,6 +270,7 @@ NextKey:
             Else
                 arrAaboutLink(2) = "[Not recorded]"
             End If
+            objRK.Close()
             Return arrAaboutLink
         End Get
     End Property
@@ -312,6 +322,7 @@ NextKey:
             ListViewName.Items.Add("Comments")
             ListViewName.Items.Item(CInt(i)).SubItems.Add(objRK.GetValue("Comments"))
         End If
+        objRK.Close()
     End Sub
     ''' <summary>
     ''' Only the top level of the folder is searched. The largest .exe wins, and on a tie the first
@@ -344,18 +355,26 @@ NextKey:
         objMicrosoft(2) = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Installer\Products")
         objMicrosoft(3) = Registry.LocalMachine.OpenSubKey("SOFTWARE\Classes\Installer\Products")
         objMicrosoft(4) = Registry.CurrentUser.OpenSubKey("SOFTWARE\Classes\Installer\Products")
-        For i = CByte(0) To CByte(4)
-            If objMicrosoft(i) IsNot Nothing AndAlso objMicrosoft(i).GetSubKeyNames.Length > 0 Then
-                Dim subKeyProduct As RegistryKey, eachProduct As String, IconPath As String
-                For Each eachProduct In objMicrosoft(i).GetSubKeyNames
-                    subKeyProduct = objMicrosoft(i).OpenSubKey(eachProduct)
-                    IconPath = CStr(subKeyProduct.GetValue("ProductIcon", ""))
-                    If IconPath <> "" AndAlso InStr(IconPath, classID) > 0 Then
-                        Return IconPath
-                    End If
-                Next
-            End If
-        Next
+        Try
+            For i = CByte(0) To CByte(4)
+                If objMicrosoft(i) IsNot Nothing AndAlso objMicrosoft(i).GetSubKeyNames.Length > 0 Then
+                    Dim subKeyProduct As RegistryKey, eachProduct As String, IconPath As String
+                    For Each eachProduct In objMicrosoft(i).GetSubKeyNames
+                        subKeyProduct = objMicrosoft(i).OpenSubKey(eachProduct)
+                        IconPath = CStr(subKeyProduct.GetValue("ProductIcon", ""))
+                        subKeyProduct.Close()
+                        If IconPath <> "" AndAlso InStr(IconPath, classID) > 0 Then
+                            Return IconPath
+                        End If
+                    Next
+                End If
+            Next
+        Finally
+            ' The five keys are closed on each way out, a found icon's Return included.
+            For Each objKey As RegistryKey In objMicrosoft
+                If objKey IsNot Nothing Then objKey.Close()
+            Next
+        End Try
         Return ""
     End Function
     ''' <summary>

@@ -49,6 +49,8 @@ Public Class frmFindInvalidFolder
         Dim i As Integer
         Dim dlg As New VPCL.ProgressDialog
         Dim items As ListView.CheckedListViewItemCollection = livInvalidProgramFilesDir.CheckedItems
+        ' Rows leave items as they go, so the progress counts against the rows checked at the start.
+        Dim intTotal As Integer = items.Count
         '确认真的要删除
         If MessageBox.Show("Are you sure want to delete selected entries to Recycle Bin?", "Confirm Deletion", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
             Return
@@ -61,7 +63,7 @@ Public Class frmFindInvalidFolder
         For Each item As ListViewItem In items
             ' A True result ends the run: entries already handled stay removed and the rest stay
             ' listed.
-            If dlg.UpdateProgress(i, items.Count, "Removing " + item.Text) Then
+            If dlg.UpdateProgress(i, intTotal, "Removing " + item.Text) Then
                 dlg.Dispose()
                 Me.Enabled = True
                 Exit Sub
@@ -69,6 +71,9 @@ Public Class frmFindInvalidFolder
             Try
                 VPCL.FileOperate.ShellDelToRecycled(item.Text, False)
             Catch
+                ' A folder that cannot be removed keeps its row, still checked.
+                i += 1
+                Continue For
             End Try
             ' The checked row alone is selected, so that DeleteMoveToNext drops it and selects the next.
             livInvalidProgramFilesDir.SelectedItems.Clear()
@@ -81,7 +86,11 @@ Public Class frmFindInvalidFolder
         dlg.Dispose()
         Application.DoEvents()
         '更新
-        ToolStripStatusLabel1.Text = "Selectd Folders have been removed!"
+        If livInvalidProgramFilesDir.CheckedItems.Count = 0 Then
+            ToolStripStatusLabel1.Text = "Selectd Folders have been removed!"
+        Else
+            ToolStripStatusLabel1.Text = "The folders still checked could not be removed!"
+        End If
         livInvalidProgramFilesDir_SelectedIndexChanged(Nothing, Nothing)
         proListView(livInvalidProgramFilesDir.Items.Count, livInvalidProgramFilesDir.CheckedItems.Count)
     End Sub

@@ -58,6 +58,8 @@ Imports Microsoft.Win32
         Assert.AreEqual(Color.Red, Row(frmMain.livPrograms, "SUTest New").BackColor)
         frmMain.btnMarkNew.PerformClick()
         Assert.AreEqual(Color.White, Row(frmMain.livPrograms, "SUTest New").BackColor)
+        frmMain.btnRefresh.PerformClick()
+        Assert.AreNotEqual(Color.Red, Row(frmMain.livPrograms, "SUTest New").BackColor)
     End Sub
 
     <Test()> Public Sub SelectingAProgramShowsItsLinksDetailsAndSize()
@@ -78,7 +80,7 @@ Imports Microsoft.Win32
         Dim frmMain As MainForms = OpenMainForm()
         Row(frmMain.livPrograms, "SUTest Gone").Selected = True
         Using objAnswerer As New DialogAnswerer("Yes")
-            ' The uninstaller removes its entry; Mono's registry sees that only when done in this process.
+            ' The uninstaller removes its entry; here the test does so as the question is answered.
             AddHandler objAnswerer.Answering, Sub(strTitle) Registry.LocalMachine.DeleteSubKeyTree(KeyNormal & "\SUTestGone")
             frmMain.btnUninstall.PerformClick()
             Assert.AreEqual({"Uninstall"}, objAnswerer.Titles)
