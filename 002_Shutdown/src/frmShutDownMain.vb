@@ -108,6 +108,7 @@ Public Class frmShutDownMain
             objTask = objTS.OpenTask(strTaskFile)
             s(1) = CStr(objTask.NextRunTime)
             s(2) = objTask.ApplicationName
+            objTask.Close()
             i = New ListViewItem(s)
             m_TaskIcon = MyClsIcon.GetDefaultIcon(s(2), MyClsIcon.IconSize.Small, "")
             If Not m_TaskIcon Is Nothing Then
@@ -140,6 +141,7 @@ Public Class frmShutDownMain
             For Each m_Trigger In objTask.Triggers
                 lblTaskSettings.Text &= m_Trigger.ToString & Environment.NewLine
             Next
+            objTask.Close()
         Else
             btnRun.Enabled = False
             btnDelTask.Enabled = False
@@ -152,6 +154,7 @@ Public Class frmShutDownMain
             objTask = objTS.OpenTask(livTaskList.SelectedItems(0).Text & ".job")
             Application.DoEvents()
             objTask.Run()
+            objTask.Close()
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -373,9 +376,9 @@ Public Class frmShutDownMain
             Exit Sub
         End If
         Try
-            ' Any exception from CreateTask is treated as the name already being in use.
+            ' CreateTask throws ArgumentException where a task by the name already exists.
             objTask = objTS.CreateTask(strTaskName)
-        Catch ex As Exception
+        Catch ex As ArgumentException
             Dim MsgOption As DialogResult
             MsgOption = MessageBox.Show("A task with the name already exists, click Yes to replace original task, click No to rename current task name.", "Question", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             If MsgOption = Windows.Forms.DialogResult.Yes Then
@@ -388,13 +391,19 @@ Public Class frmShutDownMain
                 txtTaskName.Focus()
                 Exit Sub
             End If
+        Catch ex As Exception
+            ' Any other failure, such as denied access, is shown and the page stays.
+            e.AllowPageChange = False
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End Try
+        Dim datRun As Date = DateTimePicker1.Value
         If strType = "Shutdown" Then
             If chkTipSTSec.Checked Then
                 ' The trigger is moved earlier by the warning time so the warning ends at the
-                ' chosen time; 22:00 with 180 seconds gives 21:57. The picker keeps the shifted
-                ' value afterwards.
-                DateTimePicker1.Value = DateTimePicker1.Value.Subtract(TimeSpan.FromSeconds(nudTipSTSec.Value))
+                ' chosen time; 22:00 with 180 seconds gives 21:57. The picker keeps the chosen
+                ' time, so a retry or a later task is not moved again.
+                datRun = DateTimePicker1.Value.Subtract(TimeSpan.FromSeconds(nudTipSTSec.Value))
                 ' The action text is passed in quotes because it can contain a space, followed by
                 ' the warning seconds, for example "Power Off" 180.
                 objTask.Parameters = """" & strSTType & """ " & nudTipSTSec.Value
@@ -414,27 +423,30 @@ Public Class frmShutDownMain
             objTask.ApplicationName = runAppName
         End If
         Try
-            ' The task runs as the current machine user with no password, and only while that user
-            ' is logged on.
+            ' The task runs as the current user, domain\name, with no password, and only while that
+            ' user is logged on.
             objTask.Flags = TaskFlags.RunOnlyIfLoggedOn
-            objTask.SetAccountInformation(Environment.MachineName & "\" & Environment.UserName, Nothing)
+            objTask.SetAccountInformation(Environment.UserDomainName & "\" & Environment.UserName, Nothing)
             Dim strWeekDay As DaysOfTheWeek
             Dim m_Week As Byte
 
             Select Case strInterval
                 Case "Run Once"
-                    objTask.Triggers.Add(New RunOnceTrigger(DateTimePicker1.Value))
+                    objTask.Triggers.Add(New RunOnceTrigger(datRun))
                 Case "Every Day"
                     ' Only the hour and minute are used, so a shift across midnight wraps; 00:01
                     ' less 180 seconds gives a 23:58 trigger.
-                    objTask.Triggers.Add(New DailyTrigger(DateTimePicker1.Value.Hour, DateTimePicker1.Value.Minute))
+                    objTask.Triggers.Add(New DailyTrigger(datRun.Hour, datRun.Minute))
                 Case "Every Week"
                     For m_Week = 0 To clbWeekDay.CheckedItems.Count - 1
                         ' The chosen days are OR-ed into one flag value. Byte is wide enough
                         ' because the list has seven items.
                         strWeekDay = strWeekDay Or (getDayOfTheWeeks(clbWeekDay.CheckedItems(m_Week)))
                     Next
-                    objTask.Triggers.Add(New WeeklyTrigger(DateTimePicker1.Value.Hour, DateTimePicker1.Value.Minute, strWeekDay, nudWeek.Value))
+                    ' A warning that reaches back over midnight moves each day back one too:
+                    ' Monday 00:01 less 180 seconds is Sunday 23:58, and Sunday becomes Saturday.
+                    If datRun.Date < DateTimePicker1.Value.Date Then strWeekDay = (strWeekDay >> 1) Or ((strWeekDay And DaysOfTheWeek.Sunday) << 6)
+                    objTask.Triggers.Add(New WeeklyTrigger(datRun.Hour, datRun.Minute, strWeekDay, nudWeek.Value))
                 Case "Every Month"
                     Dim MonthDay() As Integer
                     Dim m_MonthDay As Byte
@@ -443,8 +455,11 @@ Public Class frmShutDownMain
                         ' already ensured at least one day is checked.
                         ReDim Preserve MonthDay(m_MonthDay)
                         MonthDay(m_MonthDay) = clbMonthDay.CheckedItems(m_MonthDay)
+                        ' Likewise each day moves back one, but for day 1: a month's trigger names no
+                        ' last day of the month before.
+                        If datRun.Date < DateTimePicker1.Value.Date AndAlso MonthDay(m_MonthDay) > 1 Then MonthDay(m_MonthDay) -= 1
                     Next
-                    objTask.Triggers.Add(New MonthlyTrigger(DateTimePicker1.Value.Hour, DateTimePicker1.Value.Minute, MonthDay))
+                    objTask.Triggers.Add(New MonthlyTrigger(datRun.Hour, datRun.Minute, MonthDay))
             End Select
             objTask.Save()
             objTask.Close()
