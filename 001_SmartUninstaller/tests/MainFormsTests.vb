@@ -3,7 +3,7 @@ Imports Microsoft.Win32
 
 ''' <summary>
 ''' The main window's jobs, through MainForms as the program opens it, and the rules of Uninstaller
-''' and Module2 that they rest on.
+''' and Common that they rest on.
 ''' </summary>
 <TestFixture()> Public Class MainFormsTests
     Inherits UninstallEntries

@@ -1,7 +1,7 @@
 Imports Microsoft.Win32
 Imports VMPCL
 
-Module Module2
+Module Common
     ''' <summary>
     ''' Fixed when the module loads, next to the executable.
     ''' </summary>

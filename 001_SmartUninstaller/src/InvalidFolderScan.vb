@@ -1,4 +1,4 @@
-Module Module3
+Module InvalidFolderScan
 
     ''' <summary>
     ''' Lists top-level Program Files folders that hold no files at all, or no file the scan counts

@@ -2,7 +2,7 @@ Imports System.Runtime.InteropServices
 Imports Microsoft.Win32
 Imports VMPCL
 
-Module Module1
+Module RegistryBackup
 
     ''' <summary>
     ''' Set to True only after a backup passes the size check in BackupReg. Nothing in this module
