@@ -6,13 +6,13 @@ Module InvalidFolderScan
     ''' </summary>
     Public Sub ScanInvalidProgramFile(ByVal ListViewName As System.Windows.Forms.ListView, ByVal lblTip As System.Windows.Forms.ToolStripLabel)
         Dim arrSubFiles() As String
-        Dim _ListViewItem(2) As String
+        Dim arrItem(2) As String
         Dim strFileExt As String
         Dim foundExe As Boolean = False
-        Dim IViewItem As System.Windows.Forms.ListViewItem
-        Dim strFolders As String = System.Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles).ToString
+        Dim objLVI As System.Windows.Forms.ListViewItem
+        Dim strProgramFiles As String = System.Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles)
         Try
-            For Each strCurrentFolder As String In System.IO.Directory.GetDirectories(strFolders)
+            For Each strCurrentFolder As String In System.IO.Directory.GetDirectories(strProgramFiles)
                 lblTip.Text = "Analyzing " & strCurrentFolder
                 ' Keeps the label and window responsive during the long scan.
                 Application.DoEvents()
@@ -24,12 +24,12 @@ Module InvalidFolderScan
                     If strCurDirName.Contains("microsoft") = False AndAlso strCurDirName <> "common files" AndAlso strCurDirName <> "xerox" AndAlso strCurDirName <> "uninstall information" AndAlso strCurDirName <> "windowsupdate" Then
                         arrSubFiles = System.IO.Directory.GetFiles(strCurrentFolder, "*.*", System.IO.SearchOption.AllDirectories)
                         If arrSubFiles.Length = 0 Then
-                            _ListViewItem(0) = strCurrentFolder
+                            arrItem(0) = strCurrentFolder
                             ' Size 0 marks a folder with no files anywhere below it.
-                            _ListViewItem(1) = 0
-                            _ListViewItem(2) = "Null Folder"
-                            IViewItem = New System.Windows.Forms.ListViewItem(_ListViewItem)
-                            ListViewName.Items.Add(IViewItem)
+                            arrItem(1) = 0
+                            arrItem(2) = "Null Folder"
+                            objLVI = New System.Windows.Forms.ListViewItem(arrItem)
+                            ListViewName.Items.Add(objLVI)
                         Else
                             ' A file counts if its path contains "microsoft" or "windows", or its
                             ' extension is .exe, .com, .scr or .bat. One such file is enough for
@@ -44,12 +44,12 @@ Module InvalidFolderScan
                                 foundExe = True
                             Next
                             If foundExe = False Then
-                                _ListViewItem(0) = strCurrentFolder
+                                arrItem(0) = strCurrentFolder
                                 ' Example: 1234567 bytes shows as "1,234,567", and 0 shows as "0".
-                                _ListViewItem(1) = Format(GetDirSize(New System.IO.DirectoryInfo(strCurrentFolder)), "###,###,##0")
-                                _ListViewItem(2) = "Missing Executable File"
-                                IViewItem = New System.Windows.Forms.ListViewItem(_ListViewItem)
-                                ListViewName.Items.Add(IViewItem)
+                                arrItem(1) = Format(GetDirSize(New System.IO.DirectoryInfo(strCurrentFolder)), "###,###,##0")
+                                arrItem(2) = "Missing Executable File"
+                                objLVI = New System.Windows.Forms.ListViewItem(arrItem)
+                                ListViewName.Items.Add(objLVI)
                             Else
                                 ' foundExe is shared across folders, so it must be cleared here
                                 ' before the next one.

@@ -167,7 +167,7 @@ NextKey:
     ''' white. With marking off, every row returns to black on white.
     ''' </summary>
     Public Sub IsNewApp(ByVal ListViewName As ListView)
-        Dim arrOldRecord() As String, objLVI As ListViewItem, objLVL As ListViewItem
+        Dim arrOldRecord() As String, objLVI As ListViewItem
         If MarkedRED = True Then
             If File.Exists(LogFile) Then
                 arrOldRecord = DatFileApps
@@ -184,9 +184,9 @@ NextKey:
                 End If
             End If
         Else
-            For Each objLVL In ListViewName.Items
-                objLVL.BackColor = Color.White
-                objLVL.ForeColor = Color.Black
+            For Each objLVI In ListViewName.Items
+                objLVI.BackColor = Color.White
+                objLVI.ForeColor = Color.Black
             Next
         End If
 
@@ -200,7 +200,7 @@ NextKey:
         objRK.Close()
         If DirLocation <> "" AndAlso Size = "" Then
             Try
-                Size = Format(CDbl(GetDirSize(New System.IO.DirectoryInfo(DirLocation)) / 1024), "###,###,##0.00")
+                Size = Format(GetDirSize(New System.IO.DirectoryInfo(DirLocation)) / 1024, "###,###,##0.00")
             Catch ex As Exception
             End Try
         End If
@@ -214,10 +214,10 @@ NextKey:
     ''' list. Errors are only shown in a message box.
     ''' </summary>
     Public Sub WriteDatFile(ByVal ListViewName As ListView)
-        Dim objWrite As New StreamWriter(LogFile, False), objLVL As ListViewItem
+        Dim objWrite As New StreamWriter(LogFile, False), objLVI As ListViewItem
         Try
-            For Each objLVL In ListViewName.Items
-                objWrite.WriteLine(objLVL.Text)
+            For Each objLVI In ListViewName.Items
+                objWrite.WriteLine(objLVI.Text)
             Next
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -236,7 +236,7 @@ NextKey:
                 Do While objReader.Peek >= 0
                     ReDim Preserve arrAppName(i)
                     arrAppName(i) = objReader.ReadLine
-                    i += CShort(1)
+                    i += 1
                 Loop
             Catch ex As Exception
                 MessageBox.Show(ex.Message, "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -252,26 +252,26 @@ NextKey:
     ''' </summary>
     Default Public ReadOnly Property GetLinkDetails(ByVal subKeyName As String) As String()
         Get
-            Dim arrAaboutLink(2) As String
+            Dim arrLinks(2) As String
             Dim objRK As RegistryKey
             objRK = Registry.LocalMachine.OpenSubKey(subKeyName)
             If objRK.GetValue("HelpLink", "") <> "" Then
-                arrAaboutLink(0) = CStr(objRK.GetValue("HelpLink"))
+                arrLinks(0) = CStr(objRK.GetValue("HelpLink"))
             Else
-                arrAaboutLink(0) = "[Not recorded]"
+                arrLinks(0) = "[Not recorded]"
             End If
             If objRK.GetValue("URLInfoAbout", "") <> "" Then
-                arrAaboutLink(1) = CStr(objRK.GetValue("URLInfoAbout"))
+                arrLinks(1) = CStr(objRK.GetValue("URLInfoAbout"))
             Else
-                arrAaboutLink(1) = "[Not recorded]"
+                arrLinks(1) = "[Not recorded]"
             End If
             If objRK.GetValue("URLUpdateInfo", "") <> "" Then
-                arrAaboutLink(2) = CStr(objRK.GetValue("URLUpdateInfo"))
+                arrLinks(2) = CStr(objRK.GetValue("URLUpdateInfo"))
             Else
-                arrAaboutLink(2) = "[Not recorded]"
+                arrLinks(2) = "[Not recorded]"
             End If
             objRK.Close()
-            Return arrAaboutLink
+            Return arrLinks
         End Get
     End Property
     ''' <summary>
@@ -279,48 +279,48 @@ NextKey:
     ''' always listed. Language is listed whenever the value exists, even if empty.
     ''' </summary>
     Public Sub AddOtherDetails(ByVal subKeyName As String, ByVal ListViewName As ListView)
-        Dim objRK As RegistryKey, i As Byte = CByte(0)
+        Dim objRK As RegistryKey, i As Byte = 0
         objRK = Registry.LocalMachine.OpenSubKey(subKeyName)
         If objRK.GetValue("DisplayVersion", "") <> "" Then
             ListViewName.Items.Add("Version")
-            ListViewName.Items.Item(CInt(i)).SubItems.Add(objRK.GetValue("DisplayVersion"))
-            i += CByte(1)
+            ListViewName.Items(i).SubItems.Add(objRK.GetValue("DisplayVersion"))
+            i += 1
         End If
         ListViewName.Items.Add("SystemComponent")
         If objRK.GetValue("SystemComponent", 0) = 1 Then
-            ListViewName.Items.Item(CInt(i)).SubItems.Add("Yes")
+            ListViewName.Items(i).SubItems.Add("Yes")
         Else
-            ListViewName.Items.Item(CInt(i)).SubItems.Add("No")
+            ListViewName.Items(i).SubItems.Add("No")
         End If
-        i += CByte(1)
+        i += 1
         If objRK.GetValue("Language") IsNot Nothing Then
             ListViewName.Items.Add("Language")
-            ListViewName.Items.Item(CInt(i)).SubItems.Add(objRK.GetValue("Language"))
-            i += CByte(1)
+            ListViewName.Items(i).SubItems.Add(objRK.GetValue("Language"))
+            i += 1
         End If
         If objRK.GetValue("Publisher", "") <> "" Then
             ListViewName.Items.Add("Publisher")
-            ListViewName.Items.Item(CInt(i)).SubItems.Add(objRK.GetValue("Publisher"))
-            i += CByte(1)
+            ListViewName.Items(i).SubItems.Add(objRK.GetValue("Publisher"))
+            i += 1
         End If
         If objRK.GetValue("HelpTelephone", "") <> "" Then
             ListViewName.Items.Add("HelpTelephone")
-            ListViewName.Items.Item(CInt(i)).SubItems.Add(objRK.GetValue("HelpTelephone"))
-            i += CByte(1)
+            ListViewName.Items(i).SubItems.Add(objRK.GetValue("HelpTelephone"))
+            i += 1
         End If
         If objRK.GetValue("Contact", "") <> "" Then
             ListViewName.Items.Add("Contact")
-            ListViewName.Items.Item(CInt(i)).SubItems.Add(objRK.GetValue("Contact"))
-            i += CByte(1)
+            ListViewName.Items(i).SubItems.Add(objRK.GetValue("Contact"))
+            i += 1
         End If
         If objRK.GetValue("InstallSource", "") <> "" Then
             ListViewName.Items.Add("InstallSource")
-            ListViewName.Items.Item(CInt(i)).SubItems.Add(objRK.GetValue("InstallSource"))
-            i += CByte(1)
+            ListViewName.Items(i).SubItems.Add(objRK.GetValue("InstallSource"))
+            i += 1
         End If
         If objRK.GetValue("Comments", "") <> "" Then
             ListViewName.Items.Add("Comments")
-            ListViewName.Items.Item(CInt(i)).SubItems.Add(objRK.GetValue("Comments"))
+            ListViewName.Items(i).SubItems.Add(objRK.GetValue("Comments"))
         End If
         objRK.Close()
     End Sub
@@ -330,16 +330,16 @@ NextKey:
     ''' </summary>
     Private Function GetExeIconPath(ByVal PathIcon As String) As String
         If Directory.GetFiles(PathIcon, "*.exe").Length > 0 Then
-            Dim File1 As String = "", File2 As String
-            For Each File2 In Directory.GetFiles(PathIcon, "*.exe")
-                If File1 <> "" Then
-                    Dim Info1 As New FileInfo(File2), Info2 As New FileInfo(File1)
-                    If Info1.Length > Info2.Length Then File1 = File2
+            Dim strLargest As String = "", strFile As String
+            For Each strFile In Directory.GetFiles(PathIcon, "*.exe")
+                If strLargest <> "" Then
+                    Dim objFileInfo As New FileInfo(strFile), objLargestInfo As New FileInfo(strLargest)
+                    If objFileInfo.Length > objLargestInfo.Length Then strLargest = strFile
                 Else
-                    File1 = File2
+                    strLargest = strFile
                 End If
             Next
-            Return File1
+            Return strLargest
         Else
             Return ""
         End If
@@ -349,18 +349,18 @@ NextKey:
     ''' the five locations wins.
     ''' </summary>
     Private Function GetIDIconPath(ByVal classID As String) As String
-        Dim objMicrosoft(4) As RegistryKey, i As Byte
-        objMicrosoft(0) = Registry.ClassesRoot.OpenSubKey("Installer\Products")
-        objMicrosoft(1) = Registry.LocalMachine.OpenSubKey("Software\Microsoft\Installer\Products")
-        objMicrosoft(2) = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Installer\Products")
-        objMicrosoft(3) = Registry.LocalMachine.OpenSubKey("SOFTWARE\Classes\Installer\Products")
-        objMicrosoft(4) = Registry.CurrentUser.OpenSubKey("SOFTWARE\Classes\Installer\Products")
+        Dim objProducts(4) As RegistryKey, i As Byte
+        objProducts(0) = Registry.ClassesRoot.OpenSubKey("Installer\Products")
+        objProducts(1) = Registry.LocalMachine.OpenSubKey("Software\Microsoft\Installer\Products")
+        objProducts(2) = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Installer\Products")
+        objProducts(3) = Registry.LocalMachine.OpenSubKey("SOFTWARE\Classes\Installer\Products")
+        objProducts(4) = Registry.CurrentUser.OpenSubKey("SOFTWARE\Classes\Installer\Products")
         Try
-            For i = CByte(0) To CByte(4)
-                If objMicrosoft(i) IsNot Nothing AndAlso objMicrosoft(i).GetSubKeyNames.Length > 0 Then
+            For i = 0 To 4
+                If objProducts(i) IsNot Nothing AndAlso objProducts(i).GetSubKeyNames.Length > 0 Then
                     Dim subKeyProduct As RegistryKey, eachProduct As String, IconPath As String
-                    For Each eachProduct In objMicrosoft(i).GetSubKeyNames
-                        subKeyProduct = objMicrosoft(i).OpenSubKey(eachProduct)
+                    For Each eachProduct In objProducts(i).GetSubKeyNames
+                        subKeyProduct = objProducts(i).OpenSubKey(eachProduct)
                         IconPath = CStr(subKeyProduct.GetValue("ProductIcon", ""))
                         subKeyProduct.Close()
                         If IconPath <> "" AndAlso InStr(IconPath, classID) > 0 Then
@@ -371,7 +371,7 @@ NextKey:
             Next
         Finally
             ' The five keys are closed on each way out, a found icon's Return included.
-            For Each objKey As RegistryKey In objMicrosoft
+            For Each objKey As RegistryKey In objProducts
                 If objKey IsNot Nothing Then objKey.Close()
             Next
         End Try
@@ -435,7 +435,7 @@ NextKey:
     ''' </summary>
     Private ReadOnly Property GetStartMenuFiles As String()
         Get
-            Dim FromPath As String = Environment.GetFolderPath(Environment.SpecialFolder.StartMenu).ToString
+            Dim FromPath As String = Environment.GetFolderPath(Environment.SpecialFolder.StartMenu)
             ' Starts empty, so a machine with no shortcut gives an empty list rather than Nothing.
             arrEachDirFiles = New String() {}
             GetEachDirFiles(FromPath, True, "*.lnk")
@@ -457,7 +457,7 @@ NextKey:
             For Each file In Directory.GetFiles(path, ScanFileType)
                 ReDim Preserve arrEachDirFiles(i)
                 arrEachDirFiles(i) = file
-                i += CShort(1)
+                i += 1
             Next
             For Each dir In Directory.GetDirectories(path)
                 GetEachDirFiles(dir, False, ScanFileType)
@@ -474,23 +474,23 @@ NextKey:
         If InStr(strUninstaller, "msiexec") = 0 Then
             strUninstaller = Environment.ExpandEnvironmentVariables(strUninstaller)
             If strUninstaller <> "" Then
-                Dim AppPath As String, lngNum As Byte
+                Dim AppPath As String, bytPos As Byte
                 If strUninstaller.Split(""""c).Length > 1 Then
                     AppPath = strUninstaller.Split(""""c)(1)
                 ElseIf InStr(strUninstaller, "exe"" /") > 0 Then
-                    ' lngNum is a Byte, so a match past position 255 throws and GetItem's catch
+                    ' bytPos is a Byte, so a match past position 255 throws and GetItem's catch
                     ' drops the entry.
-                    lngNum = CByte(InStr(strUninstaller, "exe"" /"))
-                    AppPath = strUninstaller.Substring(1, lngNum + 3)
+                    bytPos = CByte(InStr(strUninstaller, "exe"" /"))
+                    AppPath = strUninstaller.Substring(1, bytPos + 3)
                 ElseIf InStr(strUninstaller, "exe /") > 0 Then
-                    lngNum = CByte(InStr(strUninstaller, "exe /"))
-                    AppPath = strUninstaller.Substring(0, lngNum + 2)
+                    bytPos = CByte(InStr(strUninstaller, "exe /"))
+                    AppPath = strUninstaller.Substring(0, bytPos + 2)
                 ElseIf InStr(strUninstaller, "exe ") > 0 Then
-                    lngNum = CByte(InStr(strUninstaller, "exe "))
-                    AppPath = strUninstaller.Substring(lngNum + 3, strUninstaller.Length - lngNum - 3)
+                    bytPos = CByte(InStr(strUninstaller, "exe "))
+                    AppPath = strUninstaller.Substring(bytPos + 3, strUninstaller.Length - bytPos - 3)
                     If InStr(AppPath, ":\") > 0 Then
-                        lngNum = CByte(InStr(AppPath, ":\"))
-                        AppPath = AppPath.Substring(lngNum - 2)
+                        bytPos = CByte(InStr(AppPath, ":\"))
+                        AppPath = AppPath.Substring(bytPos - 2)
                     End If
                 Else
                     AppPath = strUninstaller

@@ -1,5 +1,4 @@
 Imports Microsoft.Win32
-Imports VPCL = VMPCL
 
 Public Class frmFindInvalidFolder
 
@@ -47,7 +46,7 @@ Public Class frmFindInvalidFolder
 
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         Dim i As Integer
-        Dim dlg As New VPCL.ProgressDialog
+        Dim dlg As New VMPCL.ProgressDialog
         Dim items As ListView.CheckedListViewItemCollection = livInvalidProgramFilesDir.CheckedItems
         ' Rows leave items as they go, so the progress counts against the rows checked at the start.
         Dim intTotal As Integer = items.Count
@@ -69,7 +68,7 @@ Public Class frmFindInvalidFolder
                 Exit Sub
             End If
             Try
-                VPCL.FileOperate.ShellDelToRecycled(item.Text, False)
+                VMPCL.FileOperate.ShellDelToRecycled(item.Text, False)
             Catch
                 ' A folder that cannot be removed keeps its row, still checked.
                 i += 1
@@ -79,7 +78,7 @@ Public Class frmFindInvalidFolder
             livInvalidProgramFilesDir.SelectedItems.Clear()
             item.Selected = True
             '移动到下一行
-            VPCL.ListViewMoveToNext.DeleteMoveToNext(livInvalidProgramFilesDir)
+            VMPCL.ListViewMoveToNext.DeleteMoveToNext(livInvalidProgramFilesDir)
             i += 1
             Application.DoEvents()
         Next
@@ -96,8 +95,8 @@ Public Class frmFindInvalidFolder
     End Sub
 
     '排序
-    Private Sub livScanReg_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles livInvalidProgramFilesDir.ColumnClick
-        VPCL.clsListViewItemSorter.sortListView(livInvalidProgramFilesDir, e)
+    Private Sub livInvalidProgramFilesDir_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles livInvalidProgramFilesDir.ColumnClick
+        VMPCL.clsListViewItemSorter.sortListView(livInvalidProgramFilesDir, e)
     End Sub
 
     '更新按钮状态
