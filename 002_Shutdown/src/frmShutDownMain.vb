@@ -97,29 +97,29 @@ Public Class frmShutDownMain
         End While
 
         livTaskList.Items.Clear()
-        Dim s(3) As String
-        Dim i As ListViewItem
+        Dim arrItem(3) As String
+        Dim objLVI As ListViewItem
         Dim strTaskFile As String
         For Each strTaskFile In objTS.GetTaskNames()
             Dim m_TaskIcon As Icon
             ' Task names carry a ".job" suffix. It is removed for display and appended again
             ' whenever a selected row is opened, run or deleted.
-            s(0) = strTaskFile.Replace(".job", "")
+            arrItem(0) = strTaskFile.Replace(".job", "")
             objTask = objTS.OpenTask(strTaskFile)
-            s(1) = CStr(objTask.NextRunTime)
-            s(2) = objTask.ApplicationName
+            arrItem(1) = CStr(objTask.NextRunTime)
+            arrItem(2) = objTask.ApplicationName
             objTask.Close()
-            i = New ListViewItem(s)
-            m_TaskIcon = MyClsIcon.GetDefaultIcon(s(2), MyClsIcon.IconSize.Small, "")
+            objLVI = New ListViewItem(arrItem)
+            m_TaskIcon = MyClsIcon.GetDefaultIcon(arrItem(2), MyClsIcon.IconSize.Small, "")
             If Not m_TaskIcon Is Nothing Then
                 ImageList1.Images.Add(m_TaskIcon)
-                i.ImageIndex = ImageList1.Images.Count - 1
+                objLVI.ImageIndex = ImageList1.Images.Count - 1
             Else
                 ' Index 0 is the default icon kept by the loop above.
-                i.ImageIndex = 0
+                objLVI.ImageIndex = 0
             End If
 
-            livTaskList.Items.Add(i)
+            livTaskList.Items.Add(objLVI)
         Next
         livTaskList.Focus()
         If livTaskList.Items.Count <> 0 Then
@@ -161,10 +161,8 @@ Public Class frmShutDownMain
     End Sub
 
     Private Sub btnDelTask_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDelTask.Click
-        Dim MsgOption As DialogResult
         ' Buttons are enabled only while a row is selected, so SelectedItems(0) exists here.
-        MsgOption = MessageBox.Show("Are you sure to delete the [" & livTaskList.SelectedItems(0).Text & "] scheduled task?", "Warnning", MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
-        If MsgOption = Windows.Forms.DialogResult.Yes Then
+        If MessageBox.Show("Are you sure to delete the [" & livTaskList.SelectedItems(0).Text & "] scheduled task?", "Warnning", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.Yes Then
             Try
                 objTS.DeleteTask(livTaskList.SelectedItems(0).Text & ".job")
                 Application.DoEvents()
@@ -232,7 +230,7 @@ Public Class frmShutDownMain
 
     Private Sub btnOpenFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpenFile.Click
         OpenFileDialog1.Filter = "Execute File(*.exe)|*.exe|All Files(*.*)|*.*"
-        OpenFileDialog1.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles).ToString
+        OpenFileDialog1.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles)
         If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             txtRunApp.Text = OpenFileDialog1.FileName
         End If
@@ -379,9 +377,7 @@ Public Class frmShutDownMain
             ' CreateTask throws ArgumentException where a task by the name already exists.
             objTask = objTS.CreateTask(strTaskName)
         Catch ex As ArgumentException
-            Dim MsgOption As DialogResult
-            MsgOption = MessageBox.Show("A task with the name already exists, click Yes to replace original task, click No to rename current task name.", "Question", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
-            If MsgOption = Windows.Forms.DialogResult.Yes Then
+            If MessageBox.Show("A task with the name already exists, click Yes to replace original task, click No to rename current task name.", "Question", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                 objTS.DeleteTask(strTaskName)
                 Application.DoEvents()
                 objTask = objTS.CreateTask(strTaskName)
@@ -413,9 +409,8 @@ Public Class frmShutDownMain
             objTask.ApplicationName = Application.StartupPath & "\ShutDownCommand.exe"
         ElseIf strType = "Reminder" Then
             objTask.Parameters = "Reminder"
-            ' MaxRunTime is in 100-nanosecond ticks, so 10,000,000 ticks make one second; 60
-            ' seconds plus 6 gives 66 seconds, or 660,000,000 ticks.
-            If chkEnableRemain.Checked Then objTask.MaxRunTime = New TimeSpan((nudRemainSecond.Value + 6) * 10000000)
+            ' MaxRunTime is the reminder's seconds plus 6; 60 seconds gives 66.
+            If chkEnableRemain.Checked Then objTask.MaxRunTime = New TimeSpan((nudRemainSecond.Value + 6) * TimeSpan.TicksPerSecond)
             ' Shutdown and Reminder both run ShutDownCommand.exe from the program folder. The
             ' first argument selects the action.
             objTask.ApplicationName = Application.StartupPath & "\ShutDownCommand.exe"
@@ -427,7 +422,7 @@ Public Class frmShutDownMain
             ' user is logged on.
             objTask.Flags = TaskFlags.RunOnlyIfLoggedOn
             objTask.SetAccountInformation(Environment.UserDomainName & "\" & Environment.UserName, Nothing)
-            Dim strWeekDay As DaysOfTheWeek
+            Dim m_WeekDays As DaysOfTheWeek
             Dim m_Week As Byte
 
             Select Case strInterval
@@ -441,12 +436,12 @@ Public Class frmShutDownMain
                     For m_Week = 0 To clbWeekDay.CheckedItems.Count - 1
                         ' The chosen days are OR-ed into one flag value. Byte is wide enough
                         ' because the list has seven items.
-                        strWeekDay = strWeekDay Or (getDayOfTheWeeks(clbWeekDay.CheckedItems(m_Week)))
+                        m_WeekDays = m_WeekDays Or (getDayOfTheWeeks(clbWeekDay.CheckedItems(m_Week)))
                     Next
                     ' A warning that reaches back over midnight moves each day back one too:
                     ' Monday 00:01 less 180 seconds is Sunday 23:58, and Sunday becomes Saturday.
-                    If datRun.Date < DateTimePicker1.Value.Date Then strWeekDay = (strWeekDay >> 1) Or ((strWeekDay And DaysOfTheWeek.Sunday) << 6)
-                    objTask.Triggers.Add(New WeeklyTrigger(datRun.Hour, datRun.Minute, strWeekDay, nudWeek.Value))
+                    If datRun.Date < DateTimePicker1.Value.Date Then m_WeekDays = (m_WeekDays >> 1) Or ((m_WeekDays And DaysOfTheWeek.Sunday) << 6)
+                    objTask.Triggers.Add(New WeeklyTrigger(datRun.Hour, datRun.Minute, m_WeekDays, nudWeek.Value))
                 Case "Every Month"
                     Dim MonthDay() As Integer
                     Dim m_MonthDay As Byte
